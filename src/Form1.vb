@@ -144,7 +144,7 @@ Public Class Form1
         toolStripNumeric1.AutoSize = False
         toolStripNumeric1.Height = 25
         toolStripNumeric1.Width = 40
-        toolStripNumeric1.Text = My.Settings.tb
+        DirectCast(toolStripNumeric1.Control, System.Windows.Forms.NumericUpDown).Value = My.Settings.tb
         AddHandler item5.Click, AddressOf h5
 
         item6.Text = "webが一定秒数無反応なら切断　右の秒数"
@@ -156,7 +156,7 @@ Public Class Form1
         toolStripNumeric2.AutoSize = False
         toolStripNumeric2.Height = 25
         toolStripNumeric2.Width = 40
-        toolStripNumeric2.Text = My.Settings.ivl
+        DirectCast(toolStripNumeric2.Control, System.Windows.Forms.NumericUpDown).Value = My.Settings.ivl
         AddHandler item6.Click, AddressOf h6
 
         item7.Text = "前後のファイルもあれば落とす"
@@ -1790,11 +1790,11 @@ exitr13:
 
         s1 = s1.Trim(chTrims2)
 
-        s1 = Replace(s1, " ", Environment.NewLine)
+        s1 = Replace(s1, " ", vbCrLf)
 
         Do
             s2 = s1
-            s1 = s1.Replace(Environment.NewLine & Environment.NewLine, Environment.NewLine)
+            s1 = s1.Replace(vbCrLf & vbCrLf, vbCrLf)
             If s2 = s1 Then Exit Do
         Loop
 
