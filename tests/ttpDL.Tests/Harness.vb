@@ -79,9 +79,10 @@ Public Module Harness
     End Function
 
     ''' <summary>
-    ''' Resets the settings, sets those a test run needs (no start-up explanation, no folder
-    ''' opening, a new save folder, a 1 s web timeout) and what setup sets, then shows a Form1. The
-    ''' working folder is a new one, where ttpDL_history.txt is kept under Mono.
+    ''' Shows a Form1 as at a first start: settings at their defaults but those a test run needs
+    ''' (no start-up explanation, no folder opening, a new save folder, a 1 s web timeout) and what
+    ''' setup sets, in a new working folder, where ttpDL_history.txt is kept under Mono. Given the
+    ''' workDir of an earlier form, it starts again there with the settings as they stand.
     ''' </summary>
     Public Function OpenForm(Optional ByVal setup As Action(Of Global.ttpDL.My.MySettings) = Nothing, Optional ByVal workDir As String = Nothing) As Form1
         If Host Is Nothing Then StartServer()
@@ -91,7 +92,7 @@ Public Module Harness
             ' As at a first start: the user.config that Save writes (under Mono in a folder of
             ' LocalApplicationData's) is removed, so every setting is at its default.
             Dim data = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
-            For Each company In Directory.GetDirectories(data)
+            For Each company In If(Directory.Exists(data), Directory.GetDirectories(data), {})
                 For Each app In Directory.GetDirectories(company, "ttpDL.Tests*")
                     File.Delete(Path.Combine(app, "user.config"))
                 Next
