@@ -116,6 +116,7 @@ Public Class Form1
         item11.Height = 150
         item1.DropDownItems.Add(item11)
         AddHandler item11.LostFocus, AddressOf h11
+        AddHandler item1.DropDownClosed, AddressOf h11
 
         Dim item2 As New ToolStripMenuItem   '文字サイズ変更
         item2.Text = "文字サイズ変更"
@@ -1778,8 +1779,8 @@ exitr13:
     End Sub
 
     ''' <summary>
-    ''' Runs on leaving the box: spaces become line breaks and blank lines collapse before skc is
-    ''' rebuilt.
+    ''' Runs on leaving the box or on closing its submenu, where Mono raises no LostFocus: spaces
+    ''' become line breaks and blank lines collapse before skc is rebuilt.
     ''' </summary>
     Private Sub h11(ByVal sender As System.Object, ByVal e As System.EventArgs)
 

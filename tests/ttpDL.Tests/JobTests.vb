@@ -157,8 +157,11 @@ Public Class JobTests
     Public Sub ExtensionsTypedWithSpacesBecomeEntries()
         Dim f = OpenForm()
         Serve(2000, "/e/v.mp4")
+        ClickForm(f)
+        Opt(f, "ダウンロードする拡張子").ShowDropDown()
         ExtensionBox(f).Text = "jpg png mp4"
-        Raise(ExtensionBox(f), "OnLostFocus", EventArgs.Empty)
+        ClickForm(f)
+        Assert.Equal("jpg" & vbCrLf & "png" & vbCrLf & "mp4", Global.ttpDL.My.Settings.kkc)
         DownloadText(f, Link("/e/v.mp4"))
         Assert.Equal({"0_v.mp4"}, Saved())
         f.Close()
