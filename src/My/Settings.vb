@@ -4,8 +4,8 @@ Namespace My
     ' The SettingsSaving event is raised before the setting values are saved.
     Partial Public NotInheritable Class MySettings
 
-        ' Mono writes every setting still at its default value as an empty value, which reads back
-        ' as "" or 0 at the next start. Setting each value again makes Save write it as it is.
+        ' Mono writes every setting still at its default value as an empty value, so the next start
+        ' reads kkc as "" and no extension matches. Setting each value again makes Save write it.
         Private Sub MySettings_SettingsSaving(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.SettingsSaving
             For Each p As Global.System.Configuration.SettingsProperty In Me.Properties
                 Me(p.Name) = Me(p.Name)

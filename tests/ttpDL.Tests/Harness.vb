@@ -1,9 +1,4 @@
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Reflection
-Imports System.Threading
-
-' Forms share one X display and Global.ttpDL.My.Settings, so the tests run one at a time.
+' Forms share one X display and My.Settings, so the tests run one at a time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
