@@ -137,7 +137,6 @@ Public Class Form1
         ContextMenuStrip1.Items.Add(item4)
 
         item5.Text = "小さなファイルは削除　右のkbより小"
-        item5.CheckOnClick = True
         ContextMenuStrip1.Items.Add(item5)
 
         toolStripNumeric1 = New ToolStripNumericUpDown
@@ -149,7 +148,6 @@ Public Class Form1
         AddHandler item5.Click, AddressOf h5
 
         item6.Text = "webが一定秒数無反応なら切断　右の秒数"
-        item6.CheckOnClick = True
         ContextMenuStrip1.Items.Add(item6)
 
         toolStripNumeric2 = New ToolStripNumericUpDown
@@ -1548,12 +1546,12 @@ exitr13:
     Private Sub Form1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseClick
 
         If menuopend = True Then
+            menuopend = False
             ContextMenuStrip1.Close()
             Label7.Enabled = True
             Label8.Enabled = True
             Label9.Enabled = True
             Label10.Enabled = True
-            menuopend = False
             Button1.Enabled = True
             Button2.Enabled = True
             Button8.Enabled = True
@@ -1740,7 +1738,12 @@ exitr13:
 
     End Sub
 
+    ''' <summary>
+    ''' item5 and item6 toggle here, not by CheckOnClick: Mono's OnClick skips that toggle for an item
+    ''' with drop-down items.
+    ''' </summary>
     Private Sub h5(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        item5.Checked = Not item5.Checked
         If item5.Checked Then
             toolStripNumeric1.Enabled = True
         Else
@@ -1755,12 +1758,21 @@ exitr13:
     ''' the menu closes.
     ''' </summary>
     Private Sub h6(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        item6.Checked = Not item6.Checked
         If item6.Checked = True Then
             toolStripNumeric2.Enabled = True
         Else
             toolStripNumeric2.Enabled = False
             My.Settings.ivl = 0
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Mono hides the menu on a click on an option although AutoClose is off, and raises no Closed:
+    ''' while the menu is meant to be open, it is shown again where it was.
+    ''' </summary>
+    Private Sub ContextMenuStrip1_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenuStrip1.VisibleChanged
+        If menuopend And Not ContextMenuStrip1.Visible Then ContextMenuStrip1.Show(ContextMenuStrip1.Location)
     End Sub
 
     Private Sub ContextMenuStrip1_Closed(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripDropDownClosedEventArgs) Handles ContextMenuStrip1.Closed

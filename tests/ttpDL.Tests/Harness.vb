@@ -149,4 +149,16 @@ Public Module Harness
         Raise(f, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 20, 20, 0))
         Application.DoEvents()
     End Sub
+
+    ''' <summary>
+    ''' A left click on an option of the open menu, as the menu gets it from the mouse: PerformClick
+    ''' alone skips the mouse-up on which Mono hides the menu.
+    ''' </summary>
+    Public Sub ClickOption(ByVal f As Form1, ByVal text As String)
+        Dim b = Opt(f, text).Bounds
+        For Each m In {"OnMouseMove", "OnMouseDown", "OnMouseUp"}
+            Raise(f.ContextMenuStrip1, m, New MouseEventArgs(MouseButtons.Left, 1, b.X + b.Width \ 2, b.Y + b.Height \ 2, 0))
+        Next
+        Application.DoEvents()
+    End Sub
 End Module

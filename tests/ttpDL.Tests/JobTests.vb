@@ -83,7 +83,10 @@ Public Class JobTests
         f.Close()
     End Sub
 
-    ''' <summary>Also: the spinners hold the restored numbers, so closing the menu stores them.</summary>
+    ''' <summary>
+    ''' Also: the spinners hold the restored numbers, so closing the menu stores them. Under Mono a
+    ''' click on an option hid the menu unstored, and one on an option with a spinner ticked nothing.
+    ''' </summary>
     <Fact>
     Public Sub OptionsMenuTogglesAndStoresEveryOption()
         Dim f = OpenForm(Sub(s) s.tb = 40)
@@ -92,9 +95,16 @@ Public Class JobTests
         Assert.False(f.Button1.Enabled)
         Assert.False(f.TabControl1.Visible)
         Assert.True(f.RadioButton5_dbg.Enabled)
-        Opt(f, "落としたファイルの頭").Checked = False
-        Opt(f, "小さなファイル").Checked = True
-        Opt(f, "ダウンロード終了を通知").Checked = True
+        For Each name In {"落としたファイルの頭", "小さなファイル", "ダウンロード終了を通知", "webが一定秒数"}
+            ClickOption(f, name)
+            Assert.True(f.ContextMenuStrip1.Visible)
+        Next
+        Assert.False(Opt(f, "落としたファイルの頭").Checked)
+        Assert.True(Opt(f, "小さなファイル").Checked)
+        Assert.True(Spinner(f, "小さなファイル").Enabled)
+        Assert.False(Opt(f, "webが一定秒数").Checked)
+        ' Ticked again, for the URL-mode download below.
+        ClickOption(f, "webが一定秒数")
         ExtensionBox(f).Text = "png"
         ClickForm(f)
         Assert.False(f.ContextMenuStrip1.Visible)
