@@ -398,6 +398,8 @@ Public Class Form1
             TextBox1.Text = Clipboard.GetText()         'Clipboard
             TabPage1.Text = "Clipboard text"
         End If
+        'Mono's clipboard and TextBox break lines with LF; the line rules below look for CRLF
+        TextBox1.Text = TextBox1.Text.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
 
         ' This is Or, not OrElse, so R13 runs even when R2 is True, and it returns False at once
         ' in URL mode. R13 may write TextBox2, whose TextChanged calls urichk; urichk is called
@@ -1803,6 +1805,8 @@ exitr13:
 
         s1 = s1.Trim(chTrims2)
 
+        'a line break typed in the box under Mono is LF; entries are split at CRLF
+        s1 = Replace(Replace(s1, vbCrLf, vbLf), vbLf, vbCrLf)
         s1 = Replace(s1, " ", vbCrLf)
 
         Do

@@ -29,7 +29,8 @@ Public Class JobTests
     Public Sub ClipboardModeCompletesAndSavesMatchingLinks()
         Dim f = OpenForm()
         Serve(2000, "/c/a.jpg", "/c/b.png", "/c/c.gif", "/c/d.txt")
-        Clipboard.SetText(String.Join(vbCrLf, "see " & Link("/c/a.jpg"), "tp://" & Host & "/c/b.png", "//" & Host & "/c/c.gif", Link("/c/d.txt")))
+        ' LF breaks, as the clipboard gives them under Mono, and a last line that is not a link
+        Clipboard.SetText(String.Join(vbLf, "see " & Link("/c/a.jpg"), "tp://" & Host & "/c/b.png", "//" & Host & "/c/c.gif", Link("/c/d.txt"), "nice, right?"))
         Download(f)
         Assert.Equal({"0_a.jpg", "1_b.png", "2_c.gif"}, Saved())
         Assert.DoesNotContain("/c/d.txt", Requested())
@@ -164,12 +165,12 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub ExtensionsTypedWithSpacesBecomeEntries()
+    Public Sub ExtensionsTypedWithSpacesOrLineBreaksBecomeEntries()
         Dim f = OpenForm()
         Serve(2000, "/e/v.mp4")
         ClickForm(f)
         Opt(f, "ダウンロードする拡張子").ShowDropDown()
-        ExtensionBox(f).Text = "jpg png mp4"
+        ExtensionBox(f).Text = "jpg png" & vbLf & "mp4"
         ClickForm(f)
         Assert.Equal("jpg" & vbCrLf & "png" & vbCrLf & "mp4", Global.ttpDL.My.Settings.kkc)
         DownloadText(f, Link("/e/v.mp4"))
