@@ -360,8 +360,10 @@ Public Class Form1
             System.Diagnostics.Process.Start(ofdp)
         End If
 
+        ' webget's wait: ivl seconds while item6 is checked, and at least 1, since Timer1's
+        ' Interval must be above 0.
         If item6.Checked Then
-            ivlprmill = My.Settings.ivl * 1000
+            ivlprmill = Math.Max(My.Settings.ivl, 1) * 1000
         Else
             ivlprmill = 60000
         End If
@@ -380,8 +382,8 @@ Public Class Form1
         TextBox5.Text = ""
         TextBox6.Text = ""
 
-        ' j, k and t are reset only here. The collected links and the repeat list therefore span
-        ' every URL of a numbered range within this click.
+        ' t is reset only here, so the repeat list spans every URL of a numbered range within this
+        ' click. webget resets j and k for each page.
         j = 0       '補完んだーのカウンタ
         k = 0
         t = 0       '既出調べ
@@ -418,7 +420,7 @@ Public Class Form1
                 ' by IsNum.
                 ss = st6.Remove(aa, bb - aa + 1)
 
-                While na <= nb
+                While na <= nb And cont
 
                     ' When the lower bound was written without leading zeros, both the plain and
                     ' the zero-padded form are tried while the number is shorter than the upper
@@ -456,6 +458,8 @@ Public Class Form1
             Else
                 st1 = TextBox1.Text
             End If
+            ' IsNum finds aa and bb in the trimmed text.
+            st1 = st1.Trim(chTrims2)
 
             ' Range expansion applies only when the text has at most one CRLF. Otherwise the text
             ' is scanned once as it stands.
@@ -763,17 +767,13 @@ exitr13:
 
         webcompflag = False
         tmin = True
-        If item6.Checked Then
+        ' Timer1 limits the wait to ivlprmill, which Button1_Click sets from item6 (60 s without it).
+        Timer1.Interval = ivlprmill
+        Timer1.Start()
 
-            ' Timer.Interval must be above 0, so ivl has to be at least 1 second while item6 is
-            ' checked.
-            Timer1.Interval = My.Settings.ivl * 1000
-            Timer1.Start()
-        End If
-
-        ' Pumps messages until DocumentCompleted sets webcompflag or Timer1 clears tmin. Timer1
-        ' only runs when item6 is checked, so without it the wait has no time limit.
-        While webcompflag = False And tmin = True  'all done time out yes
+        ' Pumps messages until DocumentCompleted sets webcompflag, Timer1 clears tmin or Button9
+        ' clears cont.
+        While webcompflag = False And tmin = True And cont  'all done time out yes
             System.Windows.Forms.Application.DoEvents()
             System.Threading.Thread.Sleep(10)
         End While
@@ -796,18 +796,25 @@ exitr13:
         End Try
 
 
-        Dim data As Byte() = wc.DownloadData(st6)
+        ' A page that answers an error or cannot be reached is logged and read as empty.
+        Dim data As Byte() = {}
+        Try
+            data = wc.DownloadData(st6)
+        Catch ex As WebException
+            TextBox6.AppendText(st6 & " <" & ex.Message & ">" & vbCrLf)
+        End Try
         str1 = enc.GetString(data)
 
 
         TextBox1.Text = str1
         TabPage1.Text = "URLsource"
         ProgressBar1.Value = 40
+        ' j and k start again for each page, so jj and kk hold this page's entries only.
+        j = 0
+        k = 0
         Call txt()
         ProgressBar1.Value = 60
 
-        ' j and k are not reset per page, so within a range each join repeats earlier pages'
-        ' entries, and dwnld skips those as repeats.
         ss1 = String.Join(vbCrLf, jj, 0, j)
         TextBox4.Text = ss1
         ss2 = String.Join(vbCrLf, kk, 0, k)
@@ -864,7 +871,8 @@ exitr13:
         'もしIEでURLにhttpを付け忘れた場合,404が返ってきます.例はテキストファイルでよろしく
         'url補完完成
 
-        ix = st4.LastIndexOf("/"c)
+        ' The name starts after the last '/' or '\', so a '..\' in the link cannot leave ofdp.
+        ix = st4.LastIndexOfAny({"/"c, "\"c})
         ix = ix + 1
         ' fn is never reset between clicks and also counts links later skipped as repeats, so
         ' prefixes keep rising and may have gaps.
@@ -897,7 +905,7 @@ exitr13:
                 st5 = st5.Substring(0, 254)
             End If
         Else
-            tha = st5.Substring(st5l - nhosei + 1)
+            tha = st5.Substring(nhosei)
 
             If st5l > 254 Then  '''''''''''''''このソフトが生成するurlもしい拡張子を含むファイル名長さは254字以内
                 st5 = st5.Substring(0, 254 - tha.Length)
@@ -917,7 +925,7 @@ exitr13:
 
         nhoseic = st5.Length
         If nhoseic > 254 Then
-            st5 = st5.Substring(0, 254)
+            st5 = st5.Substring(0, 254 - tha.Length)
             st5 = st5 & tha
         End If
 
@@ -1292,7 +1300,7 @@ exitr13:
                 b2 = str1.Substring(d, e - d)
                 d = e
                 If b2 <> "" Then
-                    ' jj and kk hold 100000 entries each, shared by every page of one click.
+                    ' jj and kk hold 100000 entries each, for one page.
                     kk(k) = b2
                     k = k + 1
                 End If
@@ -1482,6 +1490,10 @@ exitr13:
         j4 = tt1.IndexOf("?")
         If j4 <> -1 Then
             tt1 = tt1.Substring(0, j4)
+        End If
+        ' A bare host has no '/' after its '//', and its root is the base.
+        If tt1.IndexOf("/", tt1.IndexOf("//") + 2) = -1 Then
+            tt1 = tt1 & "/"
         End If
 
 

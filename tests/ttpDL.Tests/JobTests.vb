@@ -61,16 +61,31 @@ Public Class JobTests
         Dim f = OpenForm()
         ServePage("/s/dir/page.html", "<html><head><title>t</title></head><body>" &
                   "<img src=""a.jpg""><a href=""./b.png"">b</a><a href=""../up.gif"">c</a>" &
-                  "<a href=/root.jpg>d</a><a href=""other.html"">e</a>" & vbCrLf &
+                  "<a href=/root.jpg>d</a><a href=""other.html"">e</a><a href=""..\..\..\w.jpg"">f</a>" & vbCrLf &
                   "text " & Link("/x/t.jpg") & vbCrLf & "</body></html>")
-        Serve(2000, "/s/dir/a.jpg", "/s/dir/b.png", "/s/up.gif", "/root.jpg", "/x/t.jpg")
+        Serve(2000, "/s/dir/a.jpg", "/s/dir/b.png", "/s/up.gif", "/root.jpg", "/w.jpg", "/x/t.jpg")
         f.RadioButton2.Checked = True
         f.TextBox2.Text = Link("/s/dir/page.html")
         Download(f)
         Dim root = "http://" & Host
-        Assert.Equal({root & "/s/dir/a.jpg", root & "/s/dir/b.png", root & "/s/up.gif", root & "/root.jpg"}, f.TextBox4.Lines)
-        Assert.Equal({"0_a.jpg", "1_b.png", "2_up.gif", "3_root.jpg", "4_t.jpg"}, Saved())
+        Assert.Equal({root & "/s/dir/a.jpg", root & "/s/dir/b.png", root & "/s/up.gif", root & "/root.jpg", root & "/s/dir/..\..\..\w.jpg"}, f.TextBox4.Lines)
+        ' The '..\' link is saved in the save folder under its last name part.
+        Assert.Equal({"0_a.jpg", "1_b.png", "2_up.gif", "3_root.jpg", "4_w.jpg", "5_t.jpg"}, Saved())
         Assert.Equal("URLsource", f.TabPage1.Text)
+        ' A page that answers 404 is logged, and the run ends with the controls given back.
+        f.TextBox2.Text = Link("/s/missing.html")
+        Download(f)
+        Assert.Contains(root & "/s/missing.html <", f.TextBox6.Text)
+        Assert.True(f.Button1.Visible And f.RadioButton1.Enabled)
+        ' With the web timeout's spinner at 0 the page is still read.
+        ClickForm(f)
+        Spinner(f, "webが一定秒数").Value = 0
+        ClickForm(f)
+        ServePage("/s/one.html", "<img src=""one.jpg"">")
+        Serve(2000, "/s/one.jpg")
+        f.TextBox2.Text = Link("/s/one.html")
+        Download(f)
+        Assert.Contains("6_one.jpg", Saved())
         f.Close()
     End Sub
 
@@ -81,6 +96,20 @@ Public Class JobTests
         DownloadText(f, Link("/r/p[01-03].jpg"))
         Assert.Equal({"p01.jpg", "p02.jpg", "p03.jpg"}, Saved())
         Assert.Equal("3", f.Label8.Text)
+        ' A range after a blank line and a space
+        Serve(2000, "/r/q1.jpg", "/r/q2.jpg")
+        DownloadText(f, "", " " & Link("/r/q[1-2].jpg"))
+        Assert.Equal({"p01.jpg", "p02.jpg", "p03.jpg", "q1.jpg", "q2.jpg"}, Saved())
+        ' A range of pages whose text parts, together, outnumber what one page may hold
+        Dim big = "<html><body><img src=""z.jpg"">" & String.Concat(Enumerable.Repeat("x<br>", 50001)) & "</body></html>"
+        ServePage("/r/big1.html", big)
+        ServePage("/r/big2.html", big)
+        Serve(2000, "/r/z.jpg")
+        f.RadioButton2.Checked = True
+        f.TextBox2.Text = Link("/r/big[1-2].html")
+        Download(f)
+        Assert.Contains("/r/big2.html", Requested())
+        Assert.Contains("z.jpg", Saved())
         f.Close()
     End Sub
 

@@ -26,6 +26,11 @@ Public Class RuleTests
         Download(f)
         Dim root = "http://" & Host
         Assert.Equal({root & "/b/z.jpg", root & "/b/x/w.jpg", root & "/b/x/y/v.jpg"}, f.TextBox4.Lines)
+        ' A page URL of a bare host: its root is the base.
+        ServePage("/", "<html><body><img src=""h.jpg""></body></html>")
+        f.TextBox2.Text = "ttp://" & Host
+        Download(f)
+        Assert.Equal({root & "/h.jpg"}, f.TextBox4.Lines)
         f.Close()
     End Sub
 
