@@ -221,10 +221,7 @@ Public Class Form1
         ' process name is running.
         If System.Diagnostics.Process.GetProcessesByName(System.Diagnostics.Process.GetCurrentProcess.ProcessName).Length > 1 Then
             Me.Close()
-            Exit Sub
         End If
-
-        Exit Sub
 
     End Sub
 
@@ -233,7 +230,6 @@ Public Class Form1
         Button1.Width = 437
 
         CheckBox3.Visible = False
-        Dim ss As Boolean = My.Settings.dbg
 
         '/////////////////////フォーム初期化/////////////////////////////////////////////////////////////
         AcceptButton = Button1          'デフォルトボタンの設定
@@ -718,8 +714,6 @@ exitr13:
             End If
         End If
 
-        Exit Function
-
     End Function
 
 
@@ -889,7 +883,6 @@ exitr13:
         Dim ds As Char
 
         Dim st5l As Integer = st5.Length
-        Dim gpt As Integer = 0
         ''''字数計算拡張子を含む字数が255文字以内(自主的）''''''
         Dim nhosei As Integer = 0
         ''''''長い名前付きUrlを補完（このソフトの範囲内）
@@ -1074,13 +1067,11 @@ exitr13:
         Dim test As Boolean = False
 
         Dim u As Integer
-        u = 0
 
         If t > 0 Then
 
             For u = 0 To t - 1
                 If st4 = (tt(u)) Then
-                    st2 = st2
                     TextBox8.AppendText(st2 & vbCrLf & "→" & st4 & "<既出>")
 
                     gf = gf + 1
@@ -1117,7 +1108,6 @@ exitr13:
                 If Val(etr) > 0 Then
                     TextBox6.AppendText(" <http" & etr & " err>" & vbCrLf)
                 Else
-                    Dim ddd As String = ErrorToString(Err.Number)
                     TextBox6.AppendText(" <ErNm" & Err.Number.ToString & " err>" & vbCrLf)
                 End If
             End If
@@ -1150,8 +1140,6 @@ exitr13:
             End If
         End If
 
-        Exit Sub
-
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
@@ -1182,8 +1170,6 @@ exitr13:
             My.Settings.hozon = ofdp
 
         End If
-
-        Exit Sub
 
     End Sub
 
@@ -1262,8 +1248,8 @@ exitr13:
         Dim ch As Integer
         Dim chs2() As Char = {">"c, " "c}       '''''''''''''str1のフレーム含む全代入先''''''''
 
-        Dim e, e1, e2, z, i, zz, d As Integer
-        Dim b1, b2, b3, b4 As String
+        Dim e, e1, e2, z, i, d As Integer
+        Dim b1, b2 As String
         e1 = 0
         e2 = 0
         e = 0
@@ -1273,21 +1259,9 @@ exitr13:
 
         b1 = ""
         b2 = ""
-        b3 = ""
-        b4 = ""
-
-        e = 0
-        z = 0
-
-
 
         ' Must run first, since it sets tt1, tt2 and tt3, which baseadd relies on.
         Call basechk(str1)
-
-        Dim g5 As Integer
-        Dim g6 As Integer
-        g5 = 0
-        g6 = 0
 
         While d < str1.Length          '     Dim str1 As String  'インデックス文字
 
@@ -1628,13 +1602,12 @@ exitr13:
     ''' </summary>
     Private Sub stkc(ByVal stm As String)
         Dim i, s As Integer
-        Dim c, e, f As Integer
+        Dim c, f As Integer
         s = stm.Length
 
 
         i = 0
         c = 0
-        e = 0
         f = 0
 
         While i < s
@@ -1881,7 +1854,6 @@ exitr13:
         End While
         TextBox1.AppendText(vbCrLf & vbCrLf)
 
-        i = 0
         i = 65
 
         Do
