@@ -13,7 +13,7 @@ Public Class Form1
     Dim nb As Integer = 0   'varsで取り出される数字の終わり
     Dim aa, bb As Integer
 
-    Dim db1, db2 As Integer  'debug用
+    Dim breakAt As Integer  'R13: 最初のCRLFの位置
 
     Dim ssa, ssb, sss As String
     Dim sa As String
@@ -569,10 +569,9 @@ Public Class Form1
             GoTo exitr13
         End If
         ' The appended CRLF guarantees one line break, so a single line has its first and last
-        ' CRLF at the same index, and db2 is its length.
+        ' CRLF at the same index, and breakAt is its length.
         st1 = st1 & vbCrLf
-        db1 = st1.Length
-        db2 = st1.IndexOf(vbCrLf)
+        breakAt = st1.IndexOf(vbCrLf)
 
         If 4 > st1.IndexOf(vbCrLf) Or st1.IndexOf(vbCrLf) + 2 < st1.LastIndexOf(vbCrLf) Then
             R13 = False
@@ -583,7 +582,7 @@ Public Class Form1
         If R13 = False Then
             GoTo exitr13
         End If
-        st1 = st1.Substring(0, db2)
+        st1 = st1.Substring(0, breakAt)
         TextBox2.Text = st1
         R13 = True
 exitr13:
@@ -655,8 +654,7 @@ exitr13:
         IsNum = False
         Dim vala As Integer
         Dim valb As Integer
-        ' This is a local Integer that hides the st1 field inside this function.
-        Dim st1 As Integer
+        Dim hyphen As Integer
 
         ss = ss.Trim(chTrims2)
 
@@ -671,12 +669,10 @@ exitr13:
                 Exit Function
             End If
 
-            st1 = 0
+            hyphen = ss.IndexOf("-", aa + 1, bb - aa - 1)
+            If hyphen >= aa + 1 Then
 
-            st1 = ss.IndexOf("-", aa + 1, bb - aa - 1)
-            If st1 >= aa + 1 Then
-
-                ssa = ss.Substring(aa + 1, st1 - aa - 1)
+                ssa = ss.Substring(aa + 1, hyphen - aa - 1)
                 vala = Val(ssa)
 
                 ' Val reads leading digits and gives 0 for text without them, so a value of 0 is
@@ -685,7 +681,7 @@ exitr13:
                     Exit Function
                 End If
 
-                ssb = ss.Substring(st1 + 1, bb - st1 - 1)
+                ssb = ss.Substring(hyphen + 1, bb - hyphen - 1)
                 valb = Val(ssb)
                 If valb = 0 AndAlso ssb.EndsWith("0") = False Then
                     Exit Function
@@ -1064,7 +1060,7 @@ exitr13:
     ''' </summary>
     Private Sub dwnld()  'dl music    st4 url  st5 name
 
-        Dim test As Boolean = False
+        Dim failed As Boolean = False
 
         Dim u As Integer
 
@@ -1100,10 +1096,10 @@ exitr13:
             ' Takes the text between the first '(' and ')' of the exception text. If it reads as a
             ' positive number it is logged as an HTTP code; otherwise Err.Number is logged.
             Dim etr As String = ex.ToString
-            Dim test2 As String = etr.IndexOf("(")
-            Dim test3 As String = etr.IndexOf(")")
-            etr = etr.Substring(test2 + 1, test3 - test2 - 1)
-            test = True
+            Dim openAt As Integer = etr.IndexOf("(")
+            Dim closeAt As Integer = etr.IndexOf(")")
+            etr = etr.Substring(openAt + 1, closeAt - openAt - 1)
+            failed = True
             If etr <> "" Then
                 If Val(etr) > 0 Then
                     TextBox6.AppendText(" <http" & etr & " err>" & vbCrLf)
@@ -1128,9 +1124,7 @@ exitr13:
             Else
                 ' A file that exists after a failed attempt and passes the size check is kept but
                 ' neither logged as got nor counted.
-                If test Then
-
-                Else
+                If Not failed Then
                     TextBox6.AppendText(" <■" & sz.ToString & "kb get■>" & vbCrLf)
                     gn = gn + 1
 
