@@ -345,9 +345,7 @@ Public Class Form1
         Button8.Enabled = False
         WebBrowser1.Visible = CheckBox1_webvsbl.Checked
 
-        If System.IO.Directory.Exists(ofdp) Then
-            ofdp = ofdp
-        Else
+        If Not System.IO.Directory.Exists(ofdp) Then
             ofdp = System.Environment.GetFolderPath(System.Environment.SpecialFolder.DesktopDirectory)
         End If
 
@@ -626,8 +624,7 @@ exitr13:
 
         reader.Close()
 
-        If System.IO.Directory.Exists(ofdp) Then
-        Else
+        If Not System.IO.Directory.Exists(ofdp) Then
             ofdp = ""
         End If
 
@@ -737,7 +734,6 @@ exitr13:
             test = test Or test2.EndsWith(s1, StringComparison.CurrentCultureIgnoreCase)
         Next
 
-        ISHP = Not test
         Return Not test
 
     End Function
@@ -1395,8 +1391,7 @@ exitr13:
             str = tt1 & str
         End If
 
-        baseadd = str
-        Return baseadd
+        Return str
     End Function
 
 
@@ -1778,8 +1773,6 @@ exitr13:
     Private Sub h11(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         Dim s1, s2 As String
-        s1 = ""
-        s2 = ""
         s1 = item11.Text
 
         s1 = s1.Trim(chTrims2)
