@@ -20,7 +20,7 @@ Public Class Form1
     Dim yy1, zz1 As Integer
     Dim dtime As Date = Now()
     Dim sd As String = Format(dtime, "yyyyMMdd")
-    Dim gn, gf, gns As Integer  'get number, get filenumber (source) , get smaller than limit files
+    Dim gn, gf, gns As Integer  'get number (per pass), links tried, files kept (not deleted by size)
 
     Dim ToolTip1 As System.Windows.Forms.ToolTip
     Dim histip As String = "ttpDL_history.txt(実行ファイルと同じディレクトリ)に保存されるデータ．変更,メモ,破棄可能"
@@ -72,11 +72,11 @@ Public Class Form1
     Dim ss1, ss2, ss3 As String
     Dim jj(99999), kk(99999), tt(299999), skc(99) As String
     Dim ttn As Integer = 0
-    Dim j, k, t As Integer  '配列に1からいれるために
+    Dim j, k, t As Integer  'jj, kk, ttに入れた数(0から)
     Dim pv As Integer   '補完んだー用プログレスバー
     Dim tt0 As String = "", tt1 As String = "", tt2 As String = "", tt3 As String = ""
     Dim pva, pvs As Double  'プログレスバー値の増加量　・値　仮
-    Dim tb As Integer   'tootip.show用
+    Dim tb As Integer   'これより小さなファイルは削除(KB)
     Dim tmin As Boolean = True
     Dim cont As Boolean = True 'DL continue
     Dim ivlprmill As Integer = 0 ' ミリ秒に変換
@@ -1054,7 +1054,7 @@ exitr13:
     ''' Downloads st4 to st5 unless st4 was already tried in this click; tt holds every URL tried
     ''' and t its count. Repeats still raise gf but not gn or gns.
     ''' </summary>
-    Private Sub dwnld()  'dl music    st4 url  st5 name
+    Private Sub dwnld()  'dl    st4 url  st5 name
 
         Dim failed As Boolean = False
 
