@@ -52,7 +52,7 @@ Public Class Form1
 
     Dim st1, st2, st3, st4, st5, nfdp, ofdp As String
     Dim chTrims() As Char = {" "c, "　"c, """"c, ControlChars.Tab} 'url補完ダウンロードの記号区分け用
-    Dim chTrims2() As Char = {" "c, "　"c, """"c, ControlChars.Tab, vbCr, vbCr, vbLf}
+    Dim chTrims2() As Char = {" "c, "　"c, """"c, ControlChars.Tab, vbCr, vbLf}
     Dim nums As String = "0123456789"
     Dim alfs As String = "ABCDEFGHIJKLMNOPQRSTUVWXYZabcdefghijklmnopqrstuvwxyz"
     Dim num() As Char = nums.ToCharArray()
@@ -180,7 +180,7 @@ Public Class Form1
         aboutitem2.AutoSize = False
         aboutitem2.Width = 210
         aboutitem2.ReadOnly = True
-        aboutitem1.Text = ("補完ダウンローダー ver1.1 20101025")
+        aboutitem1.Text = "補完ダウンローダー ver1.1 20101025"
         aboutitem2.Text = "mail to : contact@mail.example"
         itemAbout.DropDownItems.Add(aboutitem1)
         itemAbout.DropDownItems.Add(aboutitem2)
@@ -1063,7 +1063,7 @@ exitr13:
         If t > 0 Then
 
             For u = 0 To t - 1
-                If st4 = (tt(u)) Then
+                If st4 = tt(u) Then
                     TextBox8.AppendText(st2 & vbCrLf & "→" & st4 & "<既出>")
 
                     gf = gf + 1
@@ -1352,7 +1352,7 @@ exitr13:
                 Else        'when <not tag>
 
                     kk(k) = str1.Substring(e)
-                    k = (k + 1)
+                    k = k + 1
                     Exit While     '最後のからのタグが無い時 \ '
 
                 End If
